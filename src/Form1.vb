@@ -1,0 +1,108 @@
+Imports System.Threading
+
+Public Class Form1
+    Public Delegate Sub labelCallBack()
+    Dim tb2 As String = ""
+
+    Dim clearthread As New System.Threading.Thread(AddressOf clearfile)
+    Dim path As String = ""
+    Dim cancelThread As Boolean = False
+
+    Public Sub New()
+
+        ' This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        ' Add any initialization after the InitializeComponent() call.
+        path = Application.StartupPath
+        TextBox1.Text = path
+        clearthread.Start()
+    End Sub
+
+    Private Sub clearfile()
+        Dim fileName As String
+        Dim lastDay As DateTime = DateTime.Now.AddDays(-1)
+        Dim needFile As String
+        Dim ff As DateTime
+        Dim myFileInfo As System.IO.FileInfo
+        Dim FileSize As Long
+        Dim Mb As Long
+        Dim myex As Exception
+
+        needFile = "dayahead.txt"
+
+
+        While Not cancelThread
+
+            Dim myDate As DateTime = System.DateTime.Now.AddDays(1)
+            fileName = myDate.Year.ToString + myDate.Month.ToString("00") + myDate.Day.ToString("00") + "-da.csv"
+            tb2 = fileName
+            setLabels()
+
+            If System.IO.Directory.Exists(path) Then
+
+                Try
+
+                    ff = System.IO.File.GetLastWriteTime(path + "\" + needFile)
+                    ' The CSV is checked only when the text file's write time differs from the
+                    ' last one seen, and lastDay is updated first, so a failed delete is not
+                    ' retried until that time changes again.
+                    If Not (DateTime.Compare(ff, lastDay) = 0) Then
+                        'if new then check if csv file exists and is under 1 MB and delete it
+                        lastDay = ff
+                        Try
+                            ' Length throws when tomorrow's CSV does not exist yet, and the empty
+                            ' Catch turns that into a no-op.
+                            myFileInfo = New System.IO.FileInfo(path + "\" + fileName)
+                            FileSize = myFileInfo.Length
+                            ' The limit is 1,000,000 bytes, not 1,048,576, so a CSV of 1,000,000
+                            ' bytes or more is always kept.
+                            If FileSize < 1000000 Then
+                                Mb = FileSize
+                                System.IO.File.Delete(path + "\" + fileName)
+                            End If
+                        Catch
+                        End Try
+                    End If
+
+                Catch ex As Exception
+                    myex = ex
+                End Try
+
+                Thread.Sleep(500)
+
+            End If
+
+        End While
+
+    End Sub
+
+    Sub setLabels()
+        If InvokeRequired Then
+            Try
+                Dim CallBack As New labelCallBack(AddressOf setLabels)
+                Invoke(CallBack)
+            Catch ex As Exception
+                Dim mystr As String
+                mystr = ex.ToString
+
+            End Try
+        Else
+            TextBox2.Text = tb2
+        End If
+    End Sub
+
+    Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+
+        btnCancel.Enabled = False
+        ' The worker reads this flag once per pass, so it stops only after finishing the current
+        ' pass.
+        cancelThread = True
+        While (clearthread.ThreadState <> Threading.ThreadState.Stopped)
+            Thread.Sleep(100)
+        End While
+        Dim current As String
+        current = clearthread.ThreadState.ToString
+        Me.Close()
+    End Sub
+End Class
