@@ -16,6 +16,7 @@ Public Class Form1
         ' Add any initialization after the InitializeComponent() call.
         path = Application.StartupPath
         TextBox1.Text = path
+        clearthread.IsBackground = True
         clearthread.Start()
     End Sub
 

@@ -39,6 +39,16 @@ Public Class Form1Tests
         Assert.True(form.IsDisposed)
     End Sub
 
+    ' The title bar's close button skips Cancel; the worker must not keep the program running.
+    <Fact>
+    Public Sub CloseButtonLeavesNoForegroundWorker()
+        Dim form As Form1 = ShowForm()
+        Dim worker As Threading.Thread = CType(GetType(Form1).GetField("clearthread", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(form), Threading.Thread)
+        form.Close()
+        Assert.True(form.IsDisposed)
+        Assert.True(worker.IsBackground)
+    End Sub
+
     ' Runs the built program from a folder of its own, since it watches the folder it runs from.
     <Fact>
     Public Sub NewWriteTimeDeletesOnlyUndersizedCsv()
