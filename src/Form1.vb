@@ -100,6 +100,7 @@ Public Class Form1
         ' pass.
         cancelThread = True
         While (clearthread.ThreadState <> Threading.ThreadState.Stopped)
+            Application.DoEvents()
             Thread.Sleep(100)
         End While
         Dim current As String

@@ -34,6 +34,9 @@ Public Class Form1Tests
         Dim form As Form1 = ShowForm()
         Dim worker As Threading.Thread = CType(GetType(Form1).GetField("clearthread", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(form), Threading.Thread)
         Assert.True(worker.IsAlive)
+        ' The window is busy past the worker's next pass, so its update waits on the window
+        ' when Cancel is pressed.
+        Threading.Thread.Sleep(1000)
         CType(form.Controls("btnCancel"), Button).PerformClick()
         Assert.Equal(Threading.ThreadState.Stopped, worker.ThreadState)
         Assert.True(form.IsDisposed)
