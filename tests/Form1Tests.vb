@@ -18,6 +18,11 @@ Public Class Form1Tests
         Return form
     End Function
 
+    ' The form's private worker thread.
+    Private Shared Function WorkerOf(ByVal form As Form1) As Threading.Thread
+        Return CType(GetType(Form1).GetField("clearthread", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(form), Threading.Thread)
+    End Function
+
     <Fact>
     Public Sub StartShowsFolderAndTomorrowsFile()
         Dim form As Form1 = ShowForm()
@@ -32,7 +37,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub CancelStopsThreadAndClosesWindow()
         Dim form As Form1 = ShowForm()
-        Dim worker As Threading.Thread = CType(GetType(Form1).GetField("clearthread", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(form), Threading.Thread)
+        Dim worker As Threading.Thread = WorkerOf(form)
         Assert.True(worker.IsAlive)
         ' The window is busy past the worker's next pass, so its update waits on the window
         ' when Cancel is pressed.
@@ -46,7 +51,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub CloseButtonLeavesNoForegroundWorker()
         Dim form As Form1 = ShowForm()
-        Dim worker As Threading.Thread = CType(GetType(Form1).GetField("clearthread", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(form), Threading.Thread)
+        Dim worker As Threading.Thread = WorkerOf(form)
         form.Close()
         Assert.True(form.IsDisposed)
         Assert.True(worker.IsBackground)
