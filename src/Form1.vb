@@ -27,8 +27,6 @@ Public Class Form1
         Dim ff As DateTime
         Dim myFileInfo As System.IO.FileInfo
         Dim FileSize As Long
-        Dim Mb As Long
-        Dim myex As Exception
 
         needFile = "dayahead.txt"
 
@@ -59,7 +57,6 @@ Public Class Form1
                             ' The limit is 1,000,000 bytes, not 1,048,576, so a CSV of 1,000,000
                             ' bytes or more is always kept.
                             If FileSize < 1000000 Then
-                                Mb = FileSize
                                 System.IO.File.Delete(path + "\" + fileName)
                             End If
                         Catch
@@ -67,7 +64,6 @@ Public Class Form1
                     End If
 
                 Catch ex As Exception
-                    myex = ex
                 End Try
 
                 Thread.Sleep(500)
@@ -84,9 +80,6 @@ Public Class Form1
                 Dim CallBack As New labelCallBack(AddressOf setLabels)
                 Invoke(CallBack)
             Catch ex As Exception
-                Dim mystr As String
-                mystr = ex.ToString
-
             End Try
         Else
             TextBox2.Text = tb2
@@ -103,8 +96,6 @@ Public Class Form1
             Application.DoEvents()
             Thread.Sleep(100)
         End While
-        Dim current As String
-        current = clearthread.ThreadState.ToString
         Me.Close()
     End Sub
 End Class
