@@ -22,9 +22,9 @@ Public Class Form1
 
     Private Sub clearfile()
         Dim fileName As String
-        Dim lastDay As DateTime = DateTime.Now.AddDays(-1)
+        Dim lastWriteTime As DateTime = DateTime.Now.AddDays(-1)
         Dim needFile As String
-        Dim ff As DateTime
+        Dim writeTime As DateTime
         Dim myFileInfo As System.IO.FileInfo
         Dim FileSize As Long
 
@@ -42,13 +42,13 @@ Public Class Form1
 
                 Try
 
-                    ff = System.IO.File.GetLastWriteTime(path + "\" + needFile)
+                    writeTime = System.IO.File.GetLastWriteTime(path + "\" + needFile)
                     ' The CSV is checked only when the text file's write time differs from the
-                    ' last one seen, and lastDay is updated first, so a failed delete is not
+                    ' last one seen, and lastWriteTime is updated first, so a failed delete is not
                     ' retried until that time changes again.
-                    If Not (DateTime.Compare(ff, lastDay) = 0) Then
+                    If Not (DateTime.Compare(writeTime, lastWriteTime) = 0) Then
                         'if new then check if csv file exists and is under 1 MB and delete it
-                        lastDay = ff
+                        lastWriteTime = writeTime
                         Try
                             ' Length throws when tomorrow's CSV does not exist yet, and the empty
                             ' Catch turns that into a no-op.
